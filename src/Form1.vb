@@ -5,7 +5,7 @@ Public Class Form1
         Dim file_name As String = ""
 
         ' Test whether the data is text.
-        If (iData.GetDataPresent(DataFormats.Text)) Then
+        If (iData IsNot Nothing AndAlso iData.GetDataPresent(DataFormats.Text)) Then
             ' Yes it is
             Dim clip_text As String = CType(iData.GetData(DataFormats.Text), String)
 
