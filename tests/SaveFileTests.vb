@@ -15,8 +15,9 @@ Public Class SaveFileTests
     ' Runs xdotool, failing the test when the windows it waits for don't show within 30 s.
     Private Shared Sub Xdotool(args As String)
         Dim p = Run("timeout", "30 xdotool " & args)
+        Dim errors = p.StandardError.ReadToEnd()
         p.WaitForExit()
-        Assert.Equal(0, p.ExitCode)
+        Assert.True(p.ExitCode = 0, "xdotool " & args & ": " & errors)
     End Sub
 
     Private Sub Start(Optional clipText As String = Nothing)
@@ -37,7 +38,7 @@ Public Class SaveFileTests
 
     ' Types the file name and presses Return in the Save As dialog; with no name, presses Escape.
     Private Sub AnswerSaveAs(fileName As String)
-        Xdotool("search --sync --name ""^Save As$"" windowfocus --sync")
+        Xdotool("search --sync --onlyvisible --name ""^Save As$"" windowfocus --sync")
         If fileName Is Nothing Then
             Xdotool("key Escape")
         Else
@@ -52,7 +53,7 @@ Public Class SaveFileTests
 
     ' The error window shows the reason and keeps the program running until OK is pressed.
     Private Sub AssertErrorWindowUntilOk(reason As String)
-        Xdotool("search --sync --name """ & reason & """")
+        Xdotool("search --sync --onlyvisible --name """ & reason & """")
         Threading.Thread.Sleep(1000)
         Assert.False(program.HasExited, "Save File ended before OK")
         Xdotool("search --name ""^Save File$"" windowfocus --sync key Return")
