@@ -24,6 +24,8 @@ Public Class Form1
                     sw.Close()
                 Catch exc As System.IO.IOException
                     show_error(exc.ToString)
+                Catch exc As UnauthorizedAccessException
+                    show_error(exc.ToString)
                 Catch exc As System.ObjectDisposedException
                     show_error(exc.ToString)
                 Catch exc As NotSupportedException

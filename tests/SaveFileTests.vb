@@ -77,12 +77,16 @@ Public Class SaveFileTests
         Assert.Empty(Directory.GetFileSystemEntries(folder))
     End Sub
 
-    <Fact>
-    Public Sub WriteErrorShowsTheExceptionUntilOk()
+    ' A name in a missing folder, and the name of a folder, which even root may not write.
+    <Theory>
+    <InlineData("missing/x", "DirectoryNotFoundException")>
+    <InlineData("folder.xml", "UnauthorizedAccessException")>
+    Public Sub WriteErrorShowsTheExceptionUntilOk(fileName As String, reason As String)
+        Directory.CreateDirectory(Path.Combine(folder, "folder.xml"))
         Start("<a/>")
-        AnswerSaveAs(Path.Combine(folder, "missing", "x"))
-        AssertErrorWindowUntilOk("DirectoryNotFoundException")
-        Assert.Empty(Directory.GetFileSystemEntries(folder))
+        AnswerSaveAs(Path.Combine(folder, fileName))
+        AssertErrorWindowUntilOk(reason)
+        Assert.Empty(Directory.GetFiles(folder, "*", SearchOption.AllDirectories))
     End Sub
 
     <Fact>
