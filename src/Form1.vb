@@ -17,11 +17,10 @@ Public Class Form1
 
                 ' Save the data in the file.
                 Try
-                    Dim sw As System.IO.StreamWriter
                     ' CreateText replaces any existing file of that name.
-                    sw = System.IO.File.CreateText(file_name)
-                    sw.Write(clip_text)
-                    sw.Close()
+                    Using sw As System.IO.StreamWriter = System.IO.File.CreateText(file_name)
+                        sw.Write(clip_text)
+                    End Using
                 Catch exc As System.IO.IOException
                     show_error(exc.ToString)
                 Catch exc As UnauthorizedAccessException
